@@ -4,8 +4,9 @@ Public Class pelritoExporter
     Public Sub GoConvertToINP(ByVal sSource As String, ByVal sDest As String)
         Dim doc As New XmlDocument
         Dim sCode As String = ""
-        Dim sLevel As String = ""
-        Dim bString As Boolean = False
+        Dim sLevel As String
+        ' The line that ends the string in progress; Nothing until the first point.
+        Dim sEndOfString As String = Nothing
 
         doc.Load(sSource)
         Using writer As New StreamWriter(sDest, False)
@@ -16,29 +17,30 @@ Public Class pelritoExporter
 
             ' Each run of consecutive points with the same code is one string.
             For Each point As XmlNode In doc.SelectNodes("/JOBFile/Reductions/Point")
-                If Not bString OrElse point("Code").InnerText <> sCode Then
-                    If bString Then writer.WriteLine(Number(Nothing, 0) & Number(Nothing, 0) & sLevel)
+                If sEndOfString Is Nothing OrElse point("Code").InnerText <> sCode Then
+                    If sEndOfString IsNot Nothing Then writer.WriteLine(sEndOfString)
                     sCode = point("Code").InnerText
                     writer.WriteLine("080," & Left(sCode, 4).ToUpperInvariant())
-                    bString = True
                 End If
-                sLevel = Number(point("Grid")("Elevation"), -999)
-                writer.WriteLine(Number(point("Grid")("East"), -999) & Number(point("Grid")("North"), -999) & sLevel)
+                sLevel = Number(point("Grid")("Elevation"))
+                writer.WriteLine(Number(point("Grid")("East")) & Number(point("Grid")("North")) & sLevel)
+                sEndOfString = Fixed(0) & Fixed(0) & sLevel
             Next
 
-            If bString Then writer.WriteLine(Number(Nothing, 0) & Number(Nothing, 0) & sLevel)
+            If sEndOfString IsNot Nothing Then writer.WriteLine(sEndOfString)
             writer.WriteLine("999")
             writer.WriteLine("FINISH")
         End Using
     End Sub
 
-    ' A number right-aligned in 14 characters with 3 decimals; dMissing where the element is empty or absent.
-    Private Shared Function Number(ByVal node As XmlNode, ByVal dMissing As Double) As String
-        Dim dValue As Double = dMissing
+    ' The element's number, or -999 (MX's null level) where it is empty or absent.
+    Private Shared Function Number(ByVal node As XmlNode) As String
+        If node Is Nothing OrElse node.InnerText.Trim() = "" Then Return Fixed(-999)
+        Return Fixed(Double.Parse(node.InnerText, CultureInfo.InvariantCulture))
+    End Function
 
-        If node IsNot Nothing AndAlso node.InnerText.Trim() <> "" Then
-            dValue = Double.Parse(node.InnerText, CultureInfo.InvariantCulture)
-        End If
+    ' Right-aligned in 14 characters with 3 decimals and a '.' decimal point.
+    Private Shared Function Fixed(ByVal dValue As Double) As String
         Return dValue.ToString("0.000", CultureInfo.InvariantCulture).PadLeft(14)
     End Function
 

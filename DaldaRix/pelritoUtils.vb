@@ -1,15 +1,17 @@
 ' The user's Daldarix folder, the program's settings kept in it, and the renaming of a job file.
 Public Class pelritoUtils
 
-    Private Const SETTINGSFILE As String = "Settings.txt"
-
     Public Shared Function GetMyDaldarixFolder() As String
         Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Daldarix")
     End Function
 
+    Private Shared Function SettingsFile() As String
+        Return Path.Combine(GetMyDaldarixFolder(), "Settings.txt")
+    End Function
+
     ' A "NAME=value" line a setting; a name never set gives "".
     Public Shared Function GetConfigSetting(ByVal sName As String) As String
-        Dim sFile As String = Path.Combine(GetMyDaldarixFolder(), SETTINGSFILE)
+        Dim sFile As String = SettingsFile()
 
         If File.Exists(sFile) Then
             For Each sLine As String In File.ReadAllLines(sFile)
@@ -20,7 +22,7 @@ Public Class pelritoUtils
     End Function
 
     Public Shared Sub SetConfigSetting(ByVal sName As String, ByVal sValue As String)
-        Dim sFile As String = Path.Combine(GetMyDaldarixFolder(), SETTINGSFILE)
+        Dim sFile As String = SettingsFile()
         Dim listLines As New List(Of String)
 
         If File.Exists(sFile) Then listLines.AddRange(File.ReadAllLines(sFile))

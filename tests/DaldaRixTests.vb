@@ -33,8 +33,7 @@ Public Class DaldaRixTests
     <Fact>
     Public Sub GoConvertToINPCutsTheLabelAndWritesANullLevelForAnAbsentElevation()
         Dim sSource As String = Path.Combine(_sTemp, "fence.jxl")
-        File.WriteAllText(sSource, "<JOBFile><Reductions><Point><Name>1</Name><Code>fence line</Code>" &
-                                   "<Grid><North>2.5</North><East>1</East></Grid></Point></Reductions></JOBFile>")
+        File.WriteAllText(sSource, "<JOBFile><Reductions>" & Form1Tests.Point("fence line", "2.5", "1", "") & "</Reductions></JOBFile>")
 
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")

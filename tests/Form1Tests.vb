@@ -19,7 +19,7 @@ Public Class Form1Tests
         File.WriteAllText(sFile, "<JOBFile><Reductions>" & String.Join("", points) & "</Reductions></JOBFile>")
     End Sub
 
-    Private Shared Function Point(ByVal sCode As String, ByVal sNorth As String, ByVal sEast As String, ByVal sLevel As String) As String
+    Friend Shared Function Point(ByVal sCode As String, ByVal sNorth As String, ByVal sEast As String, ByVal sLevel As String) As String
         Return "<Point><Name>p</Name><Code>" & sCode & "</Code><Grid><North>" & sNorth & "</North><East>" & sEast & "</East>" & sLevel & "</Grid></Point>"
     End Function
 
