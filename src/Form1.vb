@@ -84,9 +84,9 @@ Public Class Form1
 
             For Each sFile In listFiles
                 ' Each match overwrites the box, and files are listed after the subfolders, so a
-                ' file in the outermost folder wins. The root length plus one separator is cut off
-                ' to leave a relative path, which btnGo_Click rejoins.
-                txtFile.Text = sFile.Substring(txtRoot.Text.Length + 1)
+                ' file in the outermost folder wins. The root, less any trailing separator, plus one
+                ' separator is cut off to leave a relative path, which btnGo_Click rejoins.
+                txtFile.Text = sFile.Substring(txtRoot.Text.TrimEnd("\"c, "/"c).Length + 1)
             Next
 
         End If

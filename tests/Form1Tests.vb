@@ -38,6 +38,11 @@ Public Class Form1Tests
         form.btnSearch.PerformClick()
         Assert.Equal("top.jxl", form.txtFile.Text)
 
+        ' A trailing separator on the export folder cuts nothing off the name.
+        form.txtRoot.Text = _sRoot & Path.DirectorySeparatorChar
+        form.btnSearch.PerformClick()
+        Assert.Equal("top.jxl", form.txtFile.Text)
+
         form.txtRoot.Text = Path.Combine(_sRoot, "missing")
         form.btnSearch.PerformClick()
         Assert.Equal("<None>", form.txtFile.Text)
